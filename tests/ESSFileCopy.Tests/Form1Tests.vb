@@ -21,6 +21,25 @@ Public Class Form1Tests
         Return e
     End Function
 
+    ' Copies the stand-in's data.bin into dir as a user would, and returns the copy
+    Private Function CopyFrom(disk As FailingDisk, retry As String, skip As String) As Byte()
+        form.TextBox1.Text = disk.DataFile
+        form.TextBox2.Text = dir
+        form.CBoxRetry.Text = retry
+        form.CBoxSkipSec.Text = skip
+        form.Button1.PerformClick()
+        Return File.ReadAllBytes(Path.Combine(dir, "data_EssCopy.bin"))
+    End Function
+
+    ' The stand-in's bytes (n mod 256), with first to last filled
+    Private Shared Function Expected(size As Integer, first As Integer, last As Integer, fill As Byte) As Byte()
+        Dim bytes(size - 1) As Byte
+        For n = 0 To size - 1
+            bytes(n) = If(n >= first AndAlso n <= last, fill, CByte(n Mod 256))
+        Next
+        Return bytes
+    End Function
+
     <Fact>
     Public Sub DroppedFilesFillTheBoxes()
         Dim source = Path.Combine(dir, "a.bin")
@@ -68,6 +87,36 @@ Public Class Form1Tests
         form.TextBox1.Text = Path.Combine(dir, "missing.bin")
         form.Button1.PerformClick()
         Assert.Empty(Directory.GetFileSystemEntries(dir))
+    End Sub
+
+    <Fact>
+    Public Sub BadSectorIsSkippedAndFilled()
+        Using disk As New FailingDisk(10000, "4096-4607")
+            form.RadioFillFF.Checked = True
+            Assert.Equal(Expected(10000, 4096, 5119, &HFF), CopyFrom(disk, "1", "2"))
+        End Using
+        Assert.Contains("Read error at Sector:9 Position:4096", form.TextBox3.Text)
+        Assert.Contains("Total Error Sector = 2, Total Error Data = 1024Bytes", form.TextBox3.Text)
+    End Sub
+
+    <Fact>
+    Public Sub WeakSectorReadsWithinTheRetries()
+        Using disk As New FailingDisk(10000, "4096-4607:2")
+            Assert.Equal(Expected(10000, 0, -1, 0), CopyFrom(disk, "2", "1"))
+        End Using
+        Assert.Contains("2_Correct", form.TextBox3.Text)
+        Assert.Contains("Total Error Sector = 0", form.TextBox3.Text)
+    End Sub
+
+    <Fact>
+    Public Sub UncachedCopyThroughABadSector()
+        Using disk As New FailingDisk(20000, "8192-12287")
+            form.CacheBox.Checked = True
+            form.RadioSec4096.Checked = True
+            form.RadioFillSP.Checked = True
+            Assert.Equal(Expected(20000, 8192, 12287, 32), CopyFrom(disk, "0", "1"))
+        End Using
+        Assert.Contains("Read error at Sector:3 Position:8192", form.TextBox3.Text)
     End Sub
 
     <Fact>
