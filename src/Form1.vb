@@ -182,8 +182,8 @@ Public Class Form1
 
                             ' EOFを超えない事の確認とEOFも飛ばす場合の処理
                             If retryCounter >= Integer.Parse(CBoxRetry.Text) Then
-                                If fileSize - posNext < skipBytes Then
-                                    readBytes = fileSize - posNext
+                                If fileSize - readPos < skipBytes Then
+                                    readBytes = fileSize - readPos
                                 Else
                                     readBytes = skipBytes
                                 End If

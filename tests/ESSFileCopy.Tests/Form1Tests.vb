@@ -100,6 +100,13 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub BadSectorNearTheEndKeepsTheLength()
+        Using disk As New FailingDisk(5000, "4096-4607")
+            Assert.Equal(Expected(5000, 4096, 4607, 0), CopyFrom(disk, "1", "1"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WeakSectorReadsWithinTheRetries()
         Using disk As New FailingDisk(10000, "4096-4607:2")
             Assert.Equal(Expected(10000, 0, -1, 0), CopyFrom(disk, "2", "1"))
