@@ -106,6 +106,7 @@ Public Class Form1
                 'バッファーの先頭のセクタ境界にセットする
                 Dim gch As System.Runtime.InteropServices.GCHandle
                 gch = System.Runtime.InteropServices.GCHandle.Alloc(srcBuf, System.Runtime.InteropServices.GCHandleType.Pinned)
+                Try
                 Dim addr As Long = gch.AddrOfPinnedObject.ToInt64
                 Dim adj As Integer = (secSize - addr Mod secSize) Mod secSize
                 Me.Text = titleText & " (" & adj & ")"
@@ -251,7 +252,10 @@ Public Class Form1
                     src.Dispose()
                 End Using
                 Button1.Text = "Start"
+                Finally
+                If src IsNot Nothing Then src.Dispose()
                 gch.Free()
+                End Try
                 TextBox3.AppendText(Environment.NewLine + Environment.NewLine)
                 TextBox3.AppendText("Total Error Sector = " + errorBytes.ToString + ", Total Error Data = " + readTotal.ToString + "Bytes")
                 RadioSec4096.Enabled = True
