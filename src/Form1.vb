@@ -50,11 +50,11 @@ Public Class Form1
         Dim srcBuf() As Byte        ' 読込用のバイト()
         Dim readBytes As Long       ' 実際に読込んだバイト数
         Dim dstBuf() As Byte        ' 書込用のバイト()
-        Dim readTotal As Long       ' トータルの読込・書込バイト数
+        Dim errorDataBytes As Long  ' エラーで埋めたトータルのバイト数
         Dim readAcc As Long
         Dim readPos As Long, posNext As Long    'リードの位置とエラーでスキップ後の次の読込位置
         Dim fileSize As Long
-        Dim errorBytes As Long
+        Dim errorSectors As Long
         Dim skipSec As Integer
         Dim skipBytes As Long
         Dim readTryPos As Long            '前回のエラー位置
@@ -114,12 +114,12 @@ Public Class Form1
                     dstBuf(i) = fillChar
                 Next
 
-                errorBytes = 0
-                readTotal = 0
+                errorSectors = 0
+                errorDataBytes = 0
                 readAcc = 0
                 readTryPos = 0
                 TextBox3.Text = "Read Start at " + Now.ToString  ' 読込開始時刻を表示します。
-                Using obj As New System.IO.FileStream(dstFile,
+                Using dst As New System.IO.FileStream(dstFile,
                                                          System.IO.FileMode.Create,
                                                          System.IO.FileAccess.Write)
                     '読込
@@ -150,7 +150,7 @@ Public Class Form1
                         Try
                             readPos = src.Position
                             readBytes = src.Read(srcBuf, adj, secSize)
-                            obj.Write(srcBuf, adj, readBytes)
+                            dst.Write(srcBuf, adj, readBytes)
                             readAcc += 1
                             If retryCounter > 0 Then
                                 TextBox3.AppendText(" " + retryCounter.ToString + "_Correct")
@@ -188,10 +188,10 @@ Public Class Form1
                                 Else
                                     readBytes = skipBytes
                                 End If
-                                obj.Write(dstBuf, 0, readBytes)
+                                dst.Write(dstBuf, 0, readBytes)
                                 readAcc += skipSec
-                                readTotal += readBytes
-                                errorBytes += skipSec
+                                errorDataBytes += readBytes
+                                errorSectors += skipSec
                                 retryCounter = 0
                             Else
                                 posNext = readPos
@@ -257,7 +257,7 @@ Public Class Form1
                 gch.Free()
                 End Try
                 TextBox3.AppendText(Environment.NewLine + Environment.NewLine)
-                TextBox3.AppendText("Total Error Sector = " + errorBytes.ToString + ", Total Error Data = " + readTotal.ToString + "Bytes")
+                TextBox3.AppendText("Total Error Sector = " + errorSectors.ToString + ", Total Error Data = " + errorDataBytes.ToString + "Bytes")
                 RadioSec4096.Enabled = True
                 RadioSec2048.Enabled = True
                 RadioSec512.Enabled = True
