@@ -144,7 +144,7 @@ Public Class Form1
                         Else
                             percentage = 0
                         End If
-                        ProgressBar1.Value = CInt(percentage * 200)
+                        ProgressBar1.Value = CInt(percentage * ProgressBar1.Maximum)
                         PerLabel.Text = (Fix(percentage * 1000) / 10).ToString("0.0") + "%"
                         Application.DoEvents()
                         Try
@@ -244,7 +244,7 @@ Public Class Form1
                             xRun = False
                             If src.Position = src.Length Then
                                 TextBox3.AppendText(Environment.NewLine + "Finished at " + Now.ToString)
-                                ProgressBar1.Value = 200
+                                ProgressBar1.Value = ProgressBar1.Maximum
                                 PerLabel.Text = "100%"
                             End If
                         End If
